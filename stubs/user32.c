@@ -127,8 +127,9 @@ static pthread_mutex_t sperre = PTHREAD_MUTEX_INITIALIZER;
 static int offen;
 
 /* Windows queues synthesized input. While Mono holds the pointer for the control whose Click
-   event calls mouse_event, it would hand the click to that control again, so the click waits
-   (at most 3 s) until the pointer is free and then reaches the window under it. */
+   event calls mouse_event, it would hand the click to that control again, so a button press
+   waits (at most 3 s) until the pointer is free and then reaches the window under it; its
+   release follows it. */
 static void *spaeter(void *unbenutzt)
 {
     Display *d = XOpenDisplay(NULL);
@@ -150,7 +151,7 @@ void mouse_event(int flags, int dx, int dy, int daten, void *extra)
     if (!d)
         return;
     pthread_mutex_lock(&sperre);
-    if (offen || !frei(d)) {
+    if (offen || ((flags & 0x2A) && !frei(d))) {
         if (!offen && pthread_create(&faden, NULL, spaeter, NULL) == 0)
             pthread_detach(faden);
         offen |= flags;

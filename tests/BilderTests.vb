@@ -1,4 +1,12 @@
 Public Class BilderTests
+    ''' <summary>One new TIF in sonotemp and the counter at 1, also a little later.</summary>
+    Private Shared Sub EinBildGenommen(ByVal s As Sitzung)
+        Assert.True(s.Warten(Function() s.Text("Label1") = "1"))
+        s.Warten(Function() False, 1.5)
+        Assert.Single(s.Tifs())
+        Assert.Equal("1", s.Text("Label1"))
+    End Sub
+
     <Fact>
     Public Sub Fussschalter_nimmtEinBildAuf()
         Sitzung.Mit("", Sub(s)
@@ -7,10 +15,7 @@ Public Class BilderTests
             Sitzung.Ausfuehren("xdotool", "keydown ctrl+F12")
             s.Warten(Function() False, 1)
             Sitzung.Ausfuehren("xdotool", "keyup ctrl+F12")
-            Assert.True(s.Warten(Function() s.Text("Label1") = "1"))
-            s.Warten(Function() False, 1.5)
-            Assert.Single(s.Tifs())
-            Assert.Equal("1", s.Text("Label1"))
+            EinBildGenommen(s)
         End Sub)
     End Sub
 
@@ -21,10 +26,7 @@ Public Class BilderTests
             Dim zaehler As Control = s.Form.Controls("Label1")
             Dim mitte As Point = zaehler.PointToScreen(New Point(zaehler.Width \ 2, zaehler.Height \ 2))
             Sitzung.Ausfuehren("xdotool", "mousemove " & mitte.X & " " & mitte.Y & " click 1")
-            Assert.True(s.Warten(Function() s.Text("Label1") = "1"))
-            s.Warten(Function() False, 1.5)
-            Assert.Single(s.Tifs())
-            Assert.Equal("1", s.Text("Label1"))
+            EinBildGenommen(s)
         End Sub)
     End Sub
 
