@@ -1,9 +1,7 @@
+' Stand-ins for two members of My.Computer that Mono's Visual Basic runtime gets wrong on Linux:
+' FileSystem.DeleteFile throws for every file, and Keyboard.SendKeys reaches only this program's
+' own windows, never IrfanView.
 Namespace My
-    ''' <summary>
-    ''' Stand-ins for two members of My.Computer that Mono's Visual Basic runtime gets wrong on
-    ''' Linux: FileSystem.DeleteFile throws for every file, and Keyboard.SendKeys reaches only
-    ''' this program's own windows, never IrfanView.
-    ''' </summary>
     Partial Class MyComputer
         Public Shadows ReadOnly Property FileSystem As New Dateisystem
         Public Shadows ReadOnly Property Keyboard As New Tastatur
