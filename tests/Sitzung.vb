@@ -20,7 +20,7 @@ Public Class Sitzung
     Private WithEvents Uhr As New Timer With {.Interval = 100}
     Private ReadOnly beantwortet As New HashSet(Of Form)
 
-    Public Sub New(Optional ByVal ini As String = "")
+    Public Sub New(ByVal ini As String)
         Directory.CreateDirectory(Ordner & "/c:/david/sono")
         Directory.CreateDirectory(Temp)
         Directory.CreateDirectory(Ziel)
@@ -53,12 +53,11 @@ Public Class Sitzung
         If fehler IsNot Nothing Then Runtime.ExceptionServices.ExceptionDispatchInfo.Capture(fehler).Throw()
     End Sub
 
-    Public Function Starten(ParamArray ByVal argumente() As String) As Form1
+    Public Sub Starten(ParamArray ByVal argumente() As String)
         Form = New Form1()
         Form.commandlineargs = argumente
         Form.Show()
-        Return Form
-    End Function
+    End Sub
 
     Public Function Text(ByVal name As String) As String
         Return Form.Controls(name).Text
